@@ -23,8 +23,8 @@ Public Class MainFormTests
         Return form
     End Function
 
-    Private Shared Function Inputs(form As MainForm) As String()
-        Return Find(Of TextBox)(form.Controls.Find("Inputs", True).Single()).Select(Function(box) box.Text).ToArray()
+    Private Shared Function Inputs(form As MainForm) As List(Of TextBox)
+        Return Find(Of TextBox)(form.Controls.Find("Inputs", True).Single())
     End Function
 
     Private Shared Function Output(form As MainForm) As TextBox
@@ -43,7 +43,7 @@ Public Class MainFormTests
     ''' <summary>Types the values separated by "|" into the fields in order (Nothing keeps the defaults), then clicks CALCOLA.</summary>
     Private Shared Function Calculate(form As MainForm, values As String) As String
         If values IsNot Nothing Then
-            Dim boxes = Find(Of TextBox)(form.Controls.Find("Inputs", True).Single())
+            Dim boxes = Inputs(form)
             Dim parts = values.Split("|"c)
             For i = 0 To parts.Length - 1
                 boxes(i).Text = parts(i)
@@ -57,7 +57,7 @@ Public Class MainFormTests
     Public Sub ShownFillsFirstCalculator()
         Using form = Open(0)
             Assert.Equal("Velocità della luce", Find(Of TabControl)(form).Single().SelectedTab.Text)
-            Assert.Equal({"1,5"}, Inputs(form))
+            Assert.Equal({"1,5"}, Inputs(form).Select(Function(box) box.Text))
             Assert.Equal("v = c / n", ResultRow(form, 1).Text)
         End Using
     End Sub
@@ -113,7 +113,7 @@ Public Class MainFormTests
         Using form = Open(4)
             Calculate(form, "20|30")
             Find(Of TabControl)(form).Single().SelectedIndex = 5
-            Assert.Equal({"25"}, Inputs(form))
+            Assert.Equal({"25"}, Inputs(form).Select(Function(box) box.Text))
             Assert.Equal("P = 1/f  (f in metri)", ResultRow(form, 1).Text)
             Assert.Equal("Inserisci i dati e premi CALCOLA.", Output(form).Text)
         End Using
