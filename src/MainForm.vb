@@ -196,8 +196,15 @@ Public Class MainForm
         ' Fields are cleared before controls, so GetValue cannot reach a text box from the
         ' previous tab.
         inputPanel.SuspendLayout()
+        Dim oldInputs As New List(Of TextBox)(fields.Values)
         fields.Clear()
         inputPanel.Controls.Clear()
+        ' Each removed row holds one input with its own font; both are released here.
+        For Each oldInput As TextBox In oldInputs
+            Dim oldFont = oldInput.Font
+            oldInput.Parent.Dispose()
+            oldFont.Dispose()
+        Next
         output.Text = "Inserisci i dati e premi CALCOLA."
         currentResult = ""
 
@@ -414,7 +421,9 @@ Public Class MainForm
                     g.DrawString("Lente sottile (schema non in scala)", Font, Brushes.DarkSlateGray, 18, panelHeight - 30)
                 ' Tabs 0 and 5 have no diagram and show this placeholder.
                 Case Else
-                    g.DrawString("Optics Calculator", New Font("Segoe UI", 19, FontStyle.Bold), Brushes.SteelBlue, 20, 30)
+                    Using titleFont As New Font("Segoe UI", 19, FontStyle.Bold)
+                        g.DrawString("Optics Calculator", titleFont, Brushes.SteelBlue, 20, 30)
+                    End Using
                     g.DrawString("Seleziona una sezione e premi CALCOLA.", Font, Brushes.DarkSlateGray, 20, 85)
             End Select
         End Using
