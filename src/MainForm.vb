@@ -268,7 +268,7 @@ Public Class MainForm
     ''' <summary>
     ''' Four decimals with Italian separators. For example, 1234.5 becomes "1.234,5000".
     ''' </summary>
-    Private Shared Function F(value As Double) As String
+    Private Shared Function FormatValue(value As Double) As String
         Return value.ToString("N4", CultureInfo.GetCultureInfo("it-IT"))
     End Function
 
@@ -294,13 +294,13 @@ Public Class MainForm
                     ' With n ≥ 1, v never exceeds c. For example, n = 1.5 gives 299792458 / 1.5 ≈
                     ' 199.861.638,6667 m/s.
                     If n < 1 Then Throw New ArgumentException("Per questo modello inserisci n ≥ 1.")
-                    result = "Indice n = " & F(n) & Environment.NewLine &
-                             "Velocità v = " & F(299792458.0 / n) & " m/s"
+                    result = "Indice n = " & FormatValue(n) & Environment.NewLine &
+                             "Velocità v = " & FormatValue(299792458.0 / n) & " m/s"
                 Case 1
                     Dim angle = GetValue("theta")
                     CheckAngle(angle)
-                    result = "Angolo incidente = " & F(angle) & "°" & Environment.NewLine &
-                             "Angolo riflesso = " & F(angle) & "°"
+                    result = "Angolo incidente = " & FormatValue(angle) & "°" & Environment.NewLine &
+                             "Angolo riflesso = " & FormatValue(angle) & "°"
                 Case 2
                     Dim n1 = GetValue("n1")
                     Dim n2 = GetValue("n2")
@@ -319,9 +319,9 @@ Public Class MainForm
                     Else
                         ' Clamping keeps Asin in its domain. An argument above 1 would return NaN.
                         Dim theta2 = Math.Asin(Math.Min(1.0, sinTheta2)) * 180 / Math.PI
-                        result = "n₁ = " & F(n1) & "    n₂ = " & F(n2) & Environment.NewLine &
-                                 "θ₁ = " & F(theta1) & "°" & Environment.NewLine &
-                                 "θ₂ = " & F(theta2) & "°"
+                        result = "n₁ = " & FormatValue(n1) & "    n₂ = " & FormatValue(n2) & Environment.NewLine &
+                                 "θ₁ = " & FormatValue(theta1) & "°" & Environment.NewLine &
+                                 "θ₂ = " & FormatValue(theta2) & "°"
                     End If
                 Case 3
                     Dim n1 = GetValue("n1")
@@ -333,7 +333,7 @@ Public Class MainForm
                         result = "Nessun angolo critico: occorre n₁ > n₂."
                     Else
                         Dim critical = Math.Asin(n2 / n1) * 180 / Math.PI
-                        result = "Angolo critico θc = " & F(critical) & "°"
+                        result = "Angolo critico θc = " & FormatValue(critical) & "°"
                     End If
                 Case 4
                     Dim focal = GetValue("f")
@@ -351,16 +351,16 @@ Public Class MainForm
                     Else
                         Dim q = 1 / den
                         Dim magnification = -q / p
-                        result = "Distanza immagine q = " & F(q) & " cm" & Environment.NewLine &
-                                 "Ingrandimento M = " & F(magnification) & Environment.NewLine &
+                        result = "Distanza immagine q = " & FormatValue(q) & " cm" & Environment.NewLine &
+                                 "Ingrandimento M = " & FormatValue(magnification) & Environment.NewLine &
                                  If(q > 0, "Immagine reale", "Immagine virtuale") & ", " &
                                  If(magnification < 0, "capovolta", "diritta") & "."
                     End If
                 Case 5
                     Dim focal = GetValue("f")
                     If focal = 0 Then Throw New ArgumentException("La distanza focale non può essere zero.")
-                    result = "Distanza focale = " & F(focal) & " cm" & Environment.NewLine &
-                             "Potenza P = " & F(100 / focal) & " diottrie (D)"
+                    result = "Distanza focale = " & FormatValue(focal) & " cm" & Environment.NewLine &
+                             "Potenza P = " & FormatValue(100 / focal) & " diottrie (D)"
             End Select
 
             output.Text = result
