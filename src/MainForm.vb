@@ -169,7 +169,7 @@ Public Class MainForm
     End Sub
 
     Private Function MakeButton(label As String, x As Integer, y As Integer, buttonWidth As Integer) As Button
-        Dim button As New Button() With {
+        Return New Button() With {
             .Text = label,
             .Location = New Point(x, y),
             .Size = New Size(buttonWidth, 37),
@@ -179,7 +179,6 @@ Public Class MainForm
             .Font = New Font("Segoe UI", 10, FontStyle.Bold),
             .Cursor = Cursors.Hand
         }
-        Return button
     End Function
 
     Private Sub AddField(container As FlowLayoutPanel, id As String, label As String, defaultValue As String)
